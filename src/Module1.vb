@@ -16,6 +16,9 @@ Module Module1
         Dim R As Single 'poloměr, je-li na stěně
         Dim Xs As Single 'střed kružnice x je-li na stěně
         Dim Ys As Single 'střed kružnice y je-li na stěně
+        Dim Uk As Single 'úhel oblouku v radiánech
+        Dim Pl As Single 'plocha trojúhelníku
+        Dim ukon As Boolean
     End Structure
 
     ''' <summary>
@@ -101,5 +104,7 @@ Module Module1
     ''' </summary>
     Public N_o, N_p, N_n, N_mx, N_my As Integer
     Public Z_Strecha As Boolean
+    Public Z_pudorys As Boolean 'půdorys zadán
+    Public Sb_PL_mP, Sb_PL_mN As Single
     Public Dmin, Dmax As Single
 End Module

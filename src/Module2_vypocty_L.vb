@@ -603,7 +603,7 @@ Module Module2_vypocty_L
                 Us_4 = p1
             End If
             If Lx <> Ly Then
-                If Ly < Lx Then
+                If Ly > Lx Then
                     ' pomY is the X reach of circle 1 at height Ly; the test asks whether the left
                     ' point of circle 4, (X0 + Lx - Rp, Y0 + Ly), lies on or inside circle 1.
                     pomY = Math.Sqrt(Rp ^ 2 - Ly ^ 2)
@@ -663,7 +663,7 @@ Module Module2_vypocty_L
                 ' pomY is the Y reach of circle 1 at X offset Lx; the test asks whether the top of
                 ' circle 1, (X0, Y0 + Rp), lies on or inside circle 4, that is Lx^2 + (Rp - Ly)^2
                 ' <= Rp^2.
-                If Ly > Lx Then
+                If Ly < Lx Then
                     pomY = Math.Sqrt(Rp ^ 2 - Lx ^ 2)
                     If Ly >= Rp - pomY Then
                         pomX1 = Math.Sqrt(Lx ^ 2 + Ly ^ 2)
@@ -696,7 +696,7 @@ Module Module2_vypocty_L
                         Vynulovat_Pusek(p1) : p1.I = 1 : p1.Tvar = 9 : p1.X1 = X0 - Rp : p1.Y1 = Y0 : p1.X2 = X0 : p1.Y2 = Y0 + Rp
                         p1.R = Rp : p1.Xs = X0 : p1.Ys = Y0
                         Us_1 = p1
-                        Vynulovat_Pusek(p1) : p1.I = 2 : p1.Tvar = 1 : p1.X1 = X0 : p1.Y1 = Y0 + Rp : p1.X2 = X0
+                        Vynulovat_Pusek(p1) : p1.I = 2 : p1.Tvar = 1 : p1.X1 = X0 : p1.Y1 = Y0 + Rp : p1.X2 = X0 + Lx - Math.Sqrt(Rp ^ 2 - (Rp - Ly) ^ 2)
                         p1.Y2 = Y0 + Rp : p1.Poloha = 2
                         Us_2 = p1
                         Vynulovat_Pusek(p1) : p1.I = 3 : Us_3 = p1
@@ -827,7 +827,7 @@ Module Module2_vypocty_L
                 Us_4 = p1
             End If
             If Lx <> Ly Then
-                If Ly < Lx Then
+                If Ly > Lx Then
                     pomY = Math.Sqrt(Rp ^ 2 - Ly ^ 2)
                     If Lx >= Rp - pomY Then
                         pomX1 = Math.Sqrt(Ly ^ 2 + Lx ^ 2)
@@ -872,7 +872,7 @@ Module Module2_vypocty_L
                         Us_4 = p1
                     End If
                 End If
-                If Ly > Lx Then
+                If Ly < Lx Then
                     pomY = Math.Sqrt(Rp ^ 2 - Lx ^ 2)
                     If Ly >= Rp - pomY Then
                         pomX1 = Math.Sqrt(Lx ^ 2 + Ly ^ 2)
@@ -903,7 +903,7 @@ Module Module2_vypocty_L
                         Vynulovat_Pusek(p1) : p1.I = 1 : p1.Tvar = 9 : p1.X1 = X0 + Rp : p1.Y1 = Y0 : p1.X2 = X0 : p1.Y2 = Y0 - Rp
                         p1.R = Rp : p1.Xs = X0 : p1.Ys = Y0
                         Us_1 = p1
-                        Vynulovat_Pusek(p1) : p1.I = 2 : p1.Tvar = 1 : p1.X1 = X0 : p1.Y1 = Y0 - Rp : p1.X2 = X0
+                        Vynulovat_Pusek(p1) : p1.I = 2 : p1.Tvar = 1 : p1.X1 = X0 : p1.Y1 = Y0 - Rp : p1.X2 = X0 - Lx + Math.Sqrt(Rp ^ 2 - (Rp - Ly) ^ 2)
                         p1.Y2 = Y0 - Rp : p1.Poloha = 2
                         Us_2 = p1
                         Vynulovat_Pusek(p1) : p1.I = 3 : Us_3 = p1

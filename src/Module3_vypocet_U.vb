@@ -33,8 +33,9 @@ Module Module3_vypocet_U
         If Lx > 2 * Rp Then
 
             ' With Lx > 2 * Rp, the walls at X0 + Rp and X0 + Lx - Rp stand apart, so the floor
-            ' has positive length. This block takes both sides strictly deeper than Rp.
-            If Ly1 > Rp And Ly2 > Rp Then
+            ' has positive length. This block takes both sides at least Rp deep; a side
+            ' equal to Rp leaves its wall piece with zero length.
+            If Ly1 >= Rp And Ly2 >= Rp Then
 
                 '1.úsek
                 Call Vynulovat_Pusek(i)
@@ -1882,7 +1883,7 @@ Module Module3_vypocet_U
                 ' The Hory geometry needs Lx >= Rp, so unequal sides get no segments in this range
                 ' and the caller learns this from Predat_vypocet. Only the equal-sides block above
                 ' writes segments when Lx < Rp.
-                Predat_vypocet = True
+                Predat_vypocet = (Ly1 <> Ly2)
 
                 ' Dopredu is True when the left side is deeper and False when the right side is.
                 ' With equal sides it keeps the value passed in.

@@ -17,7 +17,7 @@ Module Module4_Vypocet_Uvzn
             ' Both arcs are full quarter turns. Example with Rp = 5, Lx = 30, Ly1 = 20, Ly2 = 15,
             ' X0 = Y0 = 0: arc (0, -5) to (-5, 0), up to (-5, 15), across to (-25, 15), down to
             ' (-25, 5), then arc to (-30, 0).
-            If Ly1 > Rp And Ly2 > Rp Then
+            If Ly1 >= Rp And Ly2 >= Rp Then
                 Vynulovat_Pusek(Us)
                 Us.I = 1
                 Us.Tvar = 9
@@ -972,7 +972,7 @@ Module Module4_Vypocet_Uvzn
             ' higher side and Rp are each compared with the lower side plus hp to choose among
             ' four layouts. Equal sides produce nothing in this block.
             If Lx >= Rp Then
-                hp = Math.Sqrt(Rp ^ 2 - (Lx - Rp))
+                hp = Math.Sqrt(Rp ^ 2 - (Lx - Rp) ^ 2)
 
                 If Ly1 > Ly2 Then
                     If Ly1 > Ly2 + hp Then ' hodnoty ok
@@ -1495,12 +1495,12 @@ Module Module4_Vypocet_Uvzn
                 End If
             End If
 
-            ' Too narrow for this calculation, so Predat_vypocet asks for it to be handed on.
-            ' Dopredu is True when the first side is higher and False when the second is. With Ly1
-            ' = Ly2, Dopredu keeps the caller's value, and the two arcs from the equal-height
-            ' block above are still written. With unequal sides, no slot is written.
+            ' Too narrow for this calculation with unequal sides, so Predat_vypocet asks for it
+            ' to be handed on and no slot is written. Dopredu is True when the first side is higher
+            ' and False when the second is. With Ly1 = Ly2 nothing is handed on, Dopredu keeps the
+            ' caller's value, and the two arcs from the equal-height block above stand.
             If Lx < Rp Then
-                Predat_vypocet = True
+                Predat_vypocet = (Ly1 <> Ly2)
 
                 If Ly1 > Ly2 Then
                     Dopredu = True

@@ -274,8 +274,7 @@ Public Class Vykres
     ''' entries are arcs around (Xs, Ys). Other Tvar values are skipped.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
-        Dim i, Uhel, Zacatek, Posun_X, Posun_Y As Integer
-        Dim Q As Byte
+        Dim i, Uhel, Zacatek As Integer
         Dim St_1, St_Ys As Byte
         For i = 1 To N_o
             If OblastP(i).Tvar = 1 Then
@@ -307,11 +306,9 @@ Public Class Vykres
                             Uhel = 90
                             If .X1 < .Xs Then
                                 Zacatek = 180
-                                Q = 3
                             End If
                             If .X1 > .Xs Then
                                 Zacatek = 0
-                                Q = 1
                             End If
                         End If
                         If St_Ys = 0 Then
@@ -320,11 +317,9 @@ Public Class Vykres
                             Uhel = 180 * OblastP(i).Uk / Math.PI
                             If .X1 < .Xs Then
                                 Zacatek = 180
-                                Q = 3
                             End If
                             If .X1 > .Xs Then
                                 Zacatek = 0
-                                Q = 1
                             End If
                         End If
                     End If
@@ -334,22 +329,18 @@ Public Class Vykres
                             Uhel = 90
                             If .Y1 > .Ys Then
                                 Zacatek = 270
-                                Q = 4
                             End If
                             If .Y1 < .Ys Then
                                 Zacatek = 90
-                                Q = 2
                             End If
                         End If
                         If St_Ys = 0 Then
                             Uhel = 180 * OblastP(i).Uk / Math.PI
                             If .Y1 > .Ys Then
                                 Zacatek = 270
-                                Q = 4
                             End If
                             If .Y1 < .Ys Then
                                 Zacatek = 90
-                                Q = 2
                             End If
                         End If
                     End If
@@ -359,47 +350,25 @@ Public Class Vykres
                         If St_Ys = 2 Then
                             If .X2 < .Xs Then
                                 Zacatek = 180 - Uhel
-                                Q = 2
                             End If
                             If .X2 > .Xs Then
                                 Zacatek = 360 - Uhel
-                                Q = 4
                             End If
                         End If
                         If St_Ys = 1 Then
                             If .Y2 < .Ys Then
                                 Zacatek = 90 - Uhel
-                                Q = 1
                             End If
                             If .Y2 > .Ys Then
                                 Zacatek = 270 - Uhel
-                                Q = 3
                             End If
                         End If
                     End If
                 End With
-                ' Posun moves from the start point's pixel to the top-left corner of the circle's
-                ' bounding box. It assumes that point is the circle's right (1), bottom (2), left
-                ' (3) or top (4) point. Example: scaled radius 10 with Q = 1 puts the box 20 left
-                ' and 10 up.
-                Select Case Q
-                    Case 1
-                        Posun_X = -2 * Ro(OblastP(i).R)
-                        Posun_Y = -Ro(OblastP(i).R)
-                    Case 2
-                        Posun_X = -Ro(OblastP(i).R)
-                        Posun_Y = -2 * Ro(OblastP(i).R)
-                    Case 3
-                        Posun_X = 0
-                        Posun_Y = -Ro(OblastP(i).R)
-                    Case 4
-                        Posun_X = -Ro(OblastP(i).R)
-                        Posun_Y = 0
-                End Select
-                ' DrawArc takes the bounding box, then angles in degrees running clockwise from +X
-                ' on screen. Because B_Y flips Y, clockwise on screen is counter-clockwise in the
+                ' DrawArc takes the bounding box of the arc's own circle, centre (Xs, Ys) and
+                ' radius R, then angles in degrees running clockwise from +X on screen. Because B_Y flips Y, clockwise on screen is counter-clockwise in the
                 ' plan.
-                Grafika.DrawArc(ObrysP, B_X(OblastP(i).X1) + Posun_X, B_Y(OblastP(i).Y1) + Posun_Y, 2 * Ro(OblastP(i).R), 2 * Ro(OblastP(i).R), Zacatek, Uhel)
+                Grafika.DrawArc(ObrysP, B_X(OblastP(i).Xs) - Ro(OblastP(i).R), B_Y(OblastP(i).Ys) - Ro(OblastP(i).R), 2 * Ro(OblastP(i).R), 2 * Ro(OblastP(i).R), Zacatek, Uhel)
 
             End If
         Next
@@ -410,8 +379,7 @@ Public Class Vykres
     ''' arc logic must be made in both.
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim i, Uhel, Zacatek, Posun_X, Posun_Y As Integer
-        Dim Q As Byte
+        Dim i, Uhel, Zacatek As Integer
         Dim St_1, St_Ys As Byte
         For i = 1 To N_o
             If OblastN(i).Tvar = 1 Then
@@ -443,22 +411,18 @@ Public Class Vykres
                             Uhel = 90
                             If .X1 < .Xs Then
                                 Zacatek = 180
-                                Q = 3
                             End If
                             If .X1 > .Xs Then
                                 Zacatek = 0
-                                Q = 1
                             End If
                         End If
                         If St_Ys = 0 Then
                             Uhel = 180 * OblastN(i).Uk / Math.PI
                             If .X1 < .Xs Then
                                 Zacatek = 180
-                                Q = 3
                             End If
                             If .X1 > .Xs Then
                                 Zacatek = 0
-                                Q = 1
                             End If
                         End If
                     End If
@@ -468,22 +432,18 @@ Public Class Vykres
                             Uhel = 90
                             If .Y1 > .Ys Then
                                 Zacatek = 270
-                                Q = 4
                             End If
                             If .Y1 < .Ys Then
                                 Zacatek = 90
-                                Q = 2
                             End If
                         End If
                         If St_Ys = 0 Then
                             Uhel = 180 * OblastN(i).Uk / Math.PI
                             If .Y1 > .Ys Then
                                 Zacatek = 270
-                                Q = 4
                             End If
                             If .Y1 < .Ys Then
                                 Zacatek = 90
-                                Q = 2
                             End If
                         End If
                     End If
@@ -493,40 +453,22 @@ Public Class Vykres
                         If St_Ys = 2 Then
                             If .X2 < .Xs Then
                                 Zacatek = 180 - Uhel
-                                Q = 2
                             End If
                             If .X2 > .Xs Then
                                 Zacatek = 360 - Uhel
-                                Q = 4
                             End If
                         End If
                         If St_Ys = 1 Then
                             If .Y2 < .Ys Then
                                 Zacatek = 90 - Uhel
-                                Q = 1
                             End If
                             If .Y2 > .Ys Then
                                 Zacatek = 270 - Uhel
-                                Q = 3
                             End If
                         End If
                     End If
                 End With
-                Select Case Q
-                    Case 1
-                        Posun_X = -2 * Ro(OblastN(i).R)
-                        Posun_Y = -Ro(OblastN(i).R)
-                    Case 2
-                        Posun_X = -Ro(OblastN(i).R)
-                        Posun_Y = -2 * Ro(OblastN(i).R)
-                    Case 3
-                        Posun_X = 0
-                        Posun_Y = -Ro(OblastN(i).R)
-                    Case 4
-                        Posun_X = -Ro(OblastN(i).R)
-                        Posun_Y = 0
-                End Select
-                Grafika.DrawArc(ObrysN, B_X(OblastN(i).X1) + Posun_X, B_Y(OblastN(i).Y1) + Posun_Y, 2 * Ro(OblastN(i).R), 2 * Ro(OblastN(i).R), Zacatek, Uhel)
+                Grafika.DrawArc(ObrysN, B_X(OblastN(i).Xs) - Ro(OblastN(i).R), B_Y(OblastN(i).Ys) - Ro(OblastN(i).R), 2 * Ro(OblastN(i).R), 2 * Ro(OblastN(i).R), Zacatek, Uhel)
 
             End If
         Next

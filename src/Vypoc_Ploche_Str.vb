@@ -782,7 +782,7 @@ Module Vypoc_Ploche_Str
         Us.R = 0
         Us.Xs = 0 + F
         Us.Ys = 0 + C
-        Us.Poloha = 0
+        Us.Poloha = 2
 
         Obvod(3) = Us
 
@@ -890,22 +890,22 @@ Module Vypoc_Ploche_Str
 
         Obvod(14) = Us
 
-        ' This rebuild must come after the fixed pieces. It overwrites piece 9 when Konec_Z is
-        ' True and piece 3 when Konec_Z is False.
+        ' This rebuild must come after the fixed pieces. It overwrites pieces 9 and 10 when
+        ' Konec_Z is True and pieces 2 and 3 when Konec_Z is False.
         If Dopocten_v_Z Then
 
             If Konec_Z Then
 
                 Dim I As Integer
 
-                ' Pieces 4 to 9 are reset and the L helper fills only 4, 5, 8 and 9. That leaves 6
-                ' and 7 holding just their index.
+                ' Pieces 4 to 9 are reset and the L helper fills 4, 5, 9 and 10. That leaves 6, 7
+                ' and 8 holding just their index.
                 For I = 4 To 9
                     Call Vynulovat_Pusek(Us)
                     Obvod(I) = Us
                 Next I
 
-                Call Vypocet_L(Obvod(4), Obvod(5), Obvod(8), Obvod(9),
+                Call Vypocet_L(Obvod(4), Obvod(5), Obvod(9), Obvod(10),
                                Rv, G - M, A - F, 0 + F, 0 + C)
 
                 Obvod(4).I = 4
@@ -914,6 +914,7 @@ Module Vypoc_Ploche_Str
                 Obvod(7).I = 7
                 Obvod(8).I = 8
                 Obvod(9).I = 9
+                Obvod(10).I = 10
 
 
             End If
@@ -922,16 +923,17 @@ Module Vypoc_Ploche_Str
 
                 Dim I As Integer
 
-                ' Pieces 3 to 8 are reset and the helper fills 3, 4, 7 and 8. That leaves 5 and 6
-                ' holding just their index.
+                ' Pieces 3 to 8 are reset and the helper fills 2, 3, 7 and 8. That leaves 4, 5 and
+                ' 6 holding just their index.
                 For I = 3 To 8
                     Call Vynulovat_Pusek(Us)
                     Obvod(I) = Us
                 Next I
 
-                Call Vypocet_L_Zrc(Obvod(3), Obvod(4), Obvod(7), Obvod(8),
+                Call Vypocet_L_Zrc(Obvod(2), Obvod(3), Obvod(7), Obvod(8),
                                    Rv, M - G, A - E, 0, 0 + C)
 
+                Obvod(2).I = 2
                 Obvod(3).I = 3
                 Obvod(4).I = 4
                 Obvod(5).I = 5
@@ -1044,7 +1046,7 @@ Module Vypoc_Ploche_Str
         Us.R = 0
         Us.Xs = 0 + N
         Us.Ys = 0 + Eh
-        Us.Poloha = 0
+        Us.Poloha = 2
 
         Obvod(3) = Us
 
@@ -1203,8 +1205,8 @@ Module Vypoc_Ploche_Str
 
         Obvod(22) = Us
 
-        ' Upper rebuild. Konec_Z True overwrites piece 9, while False overwrites piece 3 and
-        ' leaves 5 and 6 holding just their index.
+        ' Upper rebuild. Konec_Z True overwrites pieces 9 and 10, while False overwrites pieces 2
+        ' and 3 and leaves 4, 5 and 6 holding just their index.
         If Dopocten_v_Z Then
 
             If Konec_Z Then
@@ -1216,8 +1218,8 @@ Module Vypoc_Ploche_Str
                     Obvod(I) = Us
                 Next I
 
-                Call Vypocet_L(Obvod(4), Obvod(5), Obvod(8), Obvod(9),
-                               Rv, Q, W + O, 0 + N, 0 + Eh)
+                Call Vypocet_L(Obvod(4), Obvod(5), Obvod(9), Obvod(10),
+                               Rv, Q - P, W + O, 0 + N, 0 + Eh)
 
                 Obvod(4).I = 4
                 Obvod(5).I = 5
@@ -1225,6 +1227,7 @@ Module Vypoc_Ploche_Str
                 Obvod(7).I = 7
                 Obvod(8).I = 8
                 Obvod(9).I = 9
+                Obvod(10).I = 10
 
 
             End If
@@ -1238,9 +1241,10 @@ Module Vypoc_Ploche_Str
                     Obvod(I) = Us
                 Next I
 
-                Call Vypocet_L(Obvod(3), Obvod(4), Obvod(7), Obvod(8),
-                               Rv, P, A - Q, 0, 0 + Eh)
+                Call Vypocet_L_Zrc(Obvod(2), Obvod(3), Obvod(7), Obvod(8),
+                                   Rv, P - Q, A - O, 0, 0 + Eh)
 
+                Obvod(2).I = 2
                 Obvod(3).I = 3
                 Obvod(4).I = 4
                 Obvod(5).I = 5
@@ -1252,24 +1256,24 @@ Module Vypoc_Ploche_Str
 
         End If
 
-        ' Lower rebuild. It must follow the fixed pieces because Konec_V True writes piece 20 and
-        ' Konec_V False resets piece 14.
+        ' Lower rebuild. It must follow the fixed pieces because Konec_V True writes pieces 20
+        ' and 21 and Konec_V False writes pieces 13 and 14.
         If Dopocten_v_V Then
 
             If Konec_V Then
 
                 Dim I As Integer
 
-                ' Only 15 to 19 are reset, but the helper also writes 20. Pieces 17 and 18 keep
-                ' just their index.
+                ' Only 15 to 19 are reset, but the helper also writes 20 and 21. Pieces 17, 18 and
+                ' 19 keep just their index.
                 For I = 15 To 19
                     Call Vynulovat_Pusek(Us)
                     Obvod(I) = Us
                 Next I
 
                 Call Vypocet_L_Vzn(Obvod(15), Obvod(16),
-                                   Obvod(19), Obvod(20),
-                                   Rv, K, B + D, 0 + A - C, 0 - Fd)
+                                   Obvod(20), Obvod(21),
+                                   Rv, K - M, B + D, 0 + A - C, 0 - Fd)
 
                 Obvod(15).I = 15
                 Obvod(16).I = 16
@@ -1277,6 +1281,7 @@ Module Vypoc_Ploche_Str
                 Obvod(18).I = 18
                 Obvod(19).I = 19
                 Obvod(20).I = 20
+                Obvod(21).I = 21
 
 
             End If
@@ -1285,16 +1290,18 @@ Module Vypoc_Ploche_Str
 
                 Dim I As Integer
 
-                ' Pieces 16 and 17 keep just their index after the helper fills 14, 15, 18 and 19.
+                ' Pieces 15, 16 and 17 keep just their index after the helper fills 13, 14, 18 and
+                ' 19.
                 For I = 14 To 19
                     Call Vynulovat_Pusek(Us)
                     Obvod(I) = Us
                 Next I
 
-                Call Vypocet_L_Zrc_Vzn(Obvod(14), Obvod(15),
+                Call Vypocet_L_Zrc_Vzn(Obvod(13), Obvod(14),
                                        Obvod(18), Obvod(19),
-                                       Rv, M, A - B, 0 + A, 0 - Fd)
+                                       Rv, M - K, A - B, 0 + A, 0 - Fd)
 
+                Obvod(13).I = 13
                 Obvod(14).I = 14
                 Obvod(15).I = 15
                 Obvod(16).I = 16

@@ -238,7 +238,8 @@ Public Class Vypocet_SbP
         Label7.Text = Sb_PL_mN
     End Sub
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
-        ' The totals are already computed in Load; this only hides the button.
+        ' The totals are already computed in Load; this opens the drawing and hides the button.
+        Vykres.Show()
         Button2.Visible = False
     End Sub
 
