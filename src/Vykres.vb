@@ -129,13 +129,26 @@ Public Class Vykres
         d = Pudorys.Px04
         e = b - c
         f = a - d
-        Grafika.DrawLine(ObrysB, B_X(0), B_Y(0), B_X(0), B_Y(b))
-        Grafika.DrawLine(ObrysB, B_X(0), B_Y(b), B_X(d), B_Y(b))
+        ' A trial plan is drawn where its outlines lie: 1 upside down (x -> -x, y -> -y), 2
+        ' mirrored (x -> a - x), 3 mirrored upside down (x -> x - a, y -> -y).
+        Dim Sx, Ox, Sy As Single
+        Sx = 1 : Ox = 0 : Sy = 1
+        If Pudorys.Zkusebni = True Then
+            Select Case Pudorys.Zkusebni_Typ
+                Case 1 : Sx = -1 : Sy = -1
+                Case 2 : Sx = -1 : Ox = a
+                Case 3 : Ox = -a : Sy = -1
+            End Select
+        End If
+        Dim L_X = Function(X As Single) B_X(Ox + Sx * X)
+        Dim L_Y = Function(Y As Single) B_Y(Sy * Y)
+        Grafika.DrawLine(ObrysB, L_X(0), L_Y(0), L_X(0), L_Y(b))
+        Grafika.DrawLine(ObrysB, L_X(0), L_Y(b), L_X(d), L_Y(b))
         ' Because e = b - c, this edge ends at y = c, level with the next edge.
-        Grafika.DrawLine(ObrysB, B_X(d), B_Y(b), B_X(d), B_Y(b - e))
-        Grafika.DrawLine(ObrysB, B_X(d), B_Y(b - e), B_X(a), B_Y(c))
-        Grafika.DrawLine(ObrysB, B_X(a), B_Y(c), B_X(a), B_Y(0))
-        Grafika.DrawLine(ObrysB, B_X(a), B_Y(0), B_X(0), B_Y(0))
+        Grafika.DrawLine(ObrysB, L_X(d), L_Y(b), L_X(d), L_Y(b - e))
+        Grafika.DrawLine(ObrysB, L_X(d), L_Y(b - e), L_X(a), L_Y(c))
+        Grafika.DrawLine(ObrysB, L_X(a), L_Y(c), L_X(a), L_Y(0))
+        Grafika.DrawLine(ObrysB, L_X(a), L_Y(0), L_X(0), L_Y(0))
     End Sub
     ''' <summary>
     ''' T plan drawn below the X axis. The top edge lies on y = 0 from x = 0 to x = a, and the
