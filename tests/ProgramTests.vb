@@ -1,5 +1,19 @@
 Public Class ProgramTests
 
+    Private Class Spusteni
+        Inherits My.MyApplication
+
+        Function HlavniOkno() As Form
+            OnCreateMainForm()
+            Return MainForm
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub StartsInThePlanEntryWindow()
+        Assert.IsType(Of Zadani_pudorysu)(New Spusteni().HlavniOkno())
+    End Sub
+
     <Fact>
     Public Sub PlanEntryStoresThePlan()
         Z_pudorys = False
