@@ -18,7 +18,7 @@ Module Module1
         Dim Ys As Single 'střed kružnice y je-li na stěně
         Dim Uk As Single 'úhel oblouku v radiánech
         Dim Pl As Single 'plocha trojúhelníku
-        Dim ukon As Boolean
+        Dim ukon As Boolean 'Pl přičíst (True), nebo odečíst (False)
     End Structure
 
     ''' <summary>

@@ -914,7 +914,6 @@ Module Vypoc_Ploche_Str
                 Obvod(7).I = 7
                 Obvod(8).I = 8
                 Obvod(9).I = 9
-                Obvod(10).I = 10
 
 
             End If
@@ -933,7 +932,6 @@ Module Vypoc_Ploche_Str
                 Call Vypocet_L_Zrc(Obvod(2), Obvod(3), Obvod(7), Obvod(8),
                                    Rv, M - G, A - E, 0, 0 + C)
 
-                Obvod(2).I = 2
                 Obvod(3).I = 3
                 Obvod(4).I = 4
                 Obvod(5).I = 5
@@ -1227,7 +1225,6 @@ Module Vypoc_Ploche_Str
                 Obvod(7).I = 7
                 Obvod(8).I = 8
                 Obvod(9).I = 9
-                Obvod(10).I = 10
 
 
             End If
@@ -1244,7 +1241,6 @@ Module Vypoc_Ploche_Str
                 Call Vypocet_L_Zrc(Obvod(2), Obvod(3), Obvod(7), Obvod(8),
                                    Rv, P - Q, A - O, 0, 0 + Eh)
 
-                Obvod(2).I = 2
                 Obvod(3).I = 3
                 Obvod(4).I = 4
                 Obvod(5).I = 5
@@ -1281,7 +1277,6 @@ Module Vypoc_Ploche_Str
                 Obvod(18).I = 18
                 Obvod(19).I = 19
                 Obvod(20).I = 20
-                Obvod(21).I = 21
 
 
             End If
@@ -1301,7 +1296,6 @@ Module Vypoc_Ploche_Str
                                        Obvod(18), Obvod(19),
                                        Rv, M - K, A - B, 0 + A, 0 - Fd)
 
-                Obvod(13).I = 13
                 Obvod(14).I = 14
                 Obvod(15).I = 15
                 Obvod(16).I = 16
