@@ -67,28 +67,28 @@ Public Class Vykres
             Dim i As Integer
             For i = 1 To N_o
                 If OblastN(i).X1 > Sup_X Then
-                    Sup_X = Obvod(i).X1
+                    Sup_X = OblastN(i).X1
                 End If
                 If OblastN(i).X2 > Sup_X Then
-                    Sup_X = Obvod(i).X2
+                    Sup_X = OblastN(i).X2
                 End If
                 If OblastN(i).Y1 > Sup_Y Then
-                    Sup_Y = Obvod(i).Y1
+                    Sup_Y = OblastN(i).Y1
                 End If
                 If OblastN(i).Y2 > Sup_Y Then
-                    Sup_Y = Obvod(i).Y2
+                    Sup_Y = OblastN(i).Y2
                 End If
                 If OblastN(i).X1 < Inf_X Then
-                    Inf_X = Obvod(i).X1
+                    Inf_X = OblastN(i).X1
                 End If
                 If OblastN(i).X2 < Inf_X Then
-                    Inf_X = Obvod(i).X2
+                    Inf_X = OblastN(i).X2
                 End If
                 If OblastN(i).Y1 < Inf_Y Then
-                    Inf_Y = Obvod(i).Y1
+                    Inf_Y = OblastN(i).Y1
                 End If
                 If OblastN(i).Y2 < Inf_Y Then
-                    Inf_Y = Obvod(i).Y2
+                    Inf_Y = OblastN(i).Y2
                 End If
             Next
             Dim Mx, My As Single
@@ -295,6 +295,10 @@ Public Class Vykres
             End If
             If OblastP(i).Tvar = 9 Then
                 With OblastP(i)
+                    ' An arc that no case below takes, such as one with both ends off the axes or
+                    ' both on the same axis, starts at its own start point and turns through Uk.
+                    Uhel = 180 * .Uk / Math.PI
+                    Zacatek = -180 * Math.Atan2(.Y1 - .Ys, .X1 - .Xs) / Math.PI
                     'Startovní bod oblouku
                     If .X1 + 0.0001 > .Xs And .X1 - 0.0001 < .Xs Then
                         St_1 = 1
@@ -400,6 +404,10 @@ Public Class Vykres
             End If
             If OblastN(i).Tvar = 9 Then
                 With OblastN(i)
+                    ' An arc that no case below takes, such as one with both ends off the axes or
+                    ' both on the same axis, starts at its own start point and turns through Uk.
+                    Uhel = 180 * .Uk / Math.PI
+                    Zacatek = -180 * Math.Atan2(.Y1 - .Ys, .X1 - .Xs) / Math.PI
                     'Startovní bod oblouku
                     If .X1 + 0.0001 > .Xs And .X1 - 0.0001 < .Xs Then
                         St_1 = 1

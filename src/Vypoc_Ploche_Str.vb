@@ -767,7 +767,7 @@ Module Vypoc_Ploche_Str
         Us.R = Rv
         Us.Xs = 0
         Us.Ys = 0 + C
-        Us.Poloha = 1
+        Us.Poloha = 0
 
         Obvod(2) = Us
 
