@@ -5,49 +5,49 @@ Module Module_Zk_vypocty_L
     ''' corner becomes an arc of radius Rv centred on that corner.
     ''' </summary>
     Public Sub Vypoc_tvar_L_Vzn(ByVal A As Single, ByVal B As Single, ByVal C As Single, ByVal D As Single, ByVal E As Single, ByVal F As Single, ByVal Rv As Single)
-        Dim UlnSvUse As New Usek
+        Dim Us As Usek
         'Zacatek
         'Výpočet vnější strany
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 1
+        Vynulovat_Pusek(Us)
+        Us.I = 1
         ' Tvar 1 segments are axis-parallel lines: Poloha 1 is vertical and 2 is horizontal. Tvar
         ' 9 segments are arcs and also carry R and the centre Xs, Ys.
-        UlnSvUse.Tvar = 1
+        Us.Tvar = 1
         'A' ... viz pudorys.x01
         'B' ... viz pudorys.x02 ... může to být i pudorys.Rx02
         'C' ... viz pudorys.x03
         'D' ... viz pudorys.x04
         'E' ... =B- C
         'F' ... =A-D
-        UlnSvUse.X1 = Rv
-        UlnSvUse.Y1 = 0
-        UlnSvUse.X2 = UlnSvUse.X1
-        UlnSvUse.Y2 = -B
-        UlnSvUse.Poloha = 1
+        Us.X1 = Rv
+        Us.Y1 = 0
+        Us.X2 = Us.X1
+        Us.Y2 = -B
+        Us.Poloha = 1
         ' Each segment starts where the previous one ends, so moving one end point means moving
         ' the neighbour's matching point too.
-        Obvod(1) = UlnSvUse
+        Obvod(1) = Us
 
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 2
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = Rv
-        UlnSvUse.Y1 = -B
-        UlnSvUse.X2 = 0
-        UlnSvUse.Y2 = -B - Rv
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = -B
-        Obvod(2) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 3
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = 0
-        UlnSvUse.Y1 = -B - Rv
-        UlnSvUse.X2 = -D
-        UlnSvUse.Y2 = -B - Rv
-        UlnSvUse.Poloha = 2
-        Obvod(3) = UlnSvUse
+        Vynulovat_Pusek(Us)
+        Us.I = 2
+        Us.Tvar = 9
+        Us.X1 = Rv
+        Us.Y1 = -B
+        Us.X2 = 0
+        Us.Y2 = -B - Rv
+        Us.R = Rv
+        Us.Xs = 0
+        Us.Ys = -B
+        Obvod(2) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 3
+        Us.Tvar = 1
+        Us.X1 = 0
+        Us.Y1 = -B - Rv
+        Us.X2 = -D
+        Us.Y2 = -B - Rv
+        Us.Poloha = 2
+        Obvod(3) = Us
 
         ' Slots 4 to 7 must join (-D, -B - Rv), where segment 3 ends, to (-A - Rv, -C), where
         ' segment 8 starts. The helper gets the notch sides E and F and the notch corner (-D, -B).
@@ -58,47 +58,47 @@ Module Module_Zk_vypocty_L
         Obvod(6).I = 6
         Obvod(7).I = 7
 
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 8
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = -A - Rv
-        UlnSvUse.Y1 = -C
-        UlnSvUse.X2 = -A - Rv
-        UlnSvUse.Y2 = 0
-        UlnSvUse.Poloha = 1
-        Obvod(8) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 9
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = -A - Rv
-        UlnSvUse.Y1 = 0
-        UlnSvUse.X2 = -A
-        UlnSvUse.Y2 = Rv
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = -A
-        UlnSvUse.Ys = 0
-        Obvod(9) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 10
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = -A
-        UlnSvUse.Y1 = Rv
-        UlnSvUse.X2 = 0
-        UlnSvUse.Y2 = Rv
-        UlnSvUse.Poloha = 2
-        Obvod(10) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
+        Vynulovat_Pusek(Us)
+        Us.I = 8
+        Us.Tvar = 1
+        Us.X1 = -A - Rv
+        Us.Y1 = -C
+        Us.X2 = -A - Rv
+        Us.Y2 = 0
+        Us.Poloha = 1
+        Obvod(8) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 9
+        Us.Tvar = 9
+        Us.X1 = -A - Rv
+        Us.Y1 = 0
+        Us.X2 = -A
+        Us.Y2 = Rv
+        Us.R = Rv
+        Us.Xs = -A
+        Us.Ys = 0
+        Obvod(9) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 10
+        Us.Tvar = 1
+        Us.X1 = -A
+        Us.Y1 = Rv
+        Us.X2 = 0
+        Us.Y2 = Rv
+        Us.Poloha = 2
+        Obvod(10) = Us
+        Vynulovat_Pusek(Us)
         ' Closes the chain at (Rv, 0), the start of segment 1.
-        UlnSvUse.I = 11
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = 0
-        UlnSvUse.Y1 = Rv
-        UlnSvUse.X2 = Rv
-        UlnSvUse.Y2 = 0
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        Obvod(11) = UlnSvUse
+        Us.I = 11
+        Us.Tvar = 9
+        Us.X1 = 0
+        Us.Y1 = Rv
+        Us.X2 = Rv
+        Us.Y2 = 0
+        Us.R = Rv
+        Us.Xs = 0
+        Us.Ys = 0
+        Obvod(11) = Us
     End Sub
     ''' <summary>
     ''' Does nothing unless the plan is a trial one (Pudorys.Zkusebni).
@@ -142,20 +142,20 @@ Module Module_Zk_vypocty_L
     ''' turn around (A, B), (A, 0) and the origin.
     ''' </summary>
     Public Sub Vypoc_tvar_L_Zrc(ByVal A As Single, ByVal B As Single, ByVal C As Single, ByVal ByValD As Single, ByVal E As Single, ByVal F As Single, ByVal Rv As Single)
-        Dim UlnSvUse As New Usek
+        Dim Us As Usek
         'Zacatek
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 1
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = 0 - Rv
-        UlnSvUse.Y1 = 0
-        UlnSvUse.X2 = -Rv
-        UlnSvUse.Y2 = C
-        UlnSvUse.R = 0
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 1
-        Obvod(1) = UlnSvUse
+        Vynulovat_Pusek(Us)
+        Us.I = 1
+        Us.Tvar = 1
+        Us.X1 = 0 - Rv
+        Us.Y1 = 0
+        Us.X2 = -Rv
+        Us.Y2 = C
+        Us.R = 0
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 1
+        Obvod(1) = Us
         ' Slots 2 to 5 must join (-Rv, C), where segment 1 ends, to (F, B + Rv), where segment 6
         ' starts.
         Vypocet_L_Zrc(Obvod(2), Obvod(3), Obvod(4), Obvod(5), Rv, E, F, 0, C)
@@ -163,79 +163,79 @@ Module Module_Zk_vypocty_L
         Obvod(3).I = 3
         Obvod(4).I = 4
         Obvod(5).I = 5
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 6
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = F
-        UlnSvUse.Y1 = B + Rv
-        UlnSvUse.X2 = A
-        UlnSvUse.Y2 = B + Rv
-        UlnSvUse.R = 0
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 2
-        Obvod(6) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 7
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = A
-        UlnSvUse.Y1 = B + Rv
-        UlnSvUse.X2 = A + Rv
-        UlnSvUse.Y2 = B
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = A
-        UlnSvUse.Ys = B
-        UlnSvUse.Poloha = 0
-        Obvod(7) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 8
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = A + Rv
-        UlnSvUse.Y1 = B
-        UlnSvUse.X2 = A + Rv
-        UlnSvUse.Y2 = 0
-        UlnSvUse.R = 0
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 1
-        Obvod(8) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 9
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = A + Rv
-        UlnSvUse.Y1 = 0
-        UlnSvUse.X2 = A
-        UlnSvUse.Y2 = -Rv
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = A
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 0
-        Obvod(9) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 10
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = A
-        UlnSvUse.Y1 = -Rv
-        UlnSvUse.X2 = 0
-        UlnSvUse.Y2 = -Rv
-        UlnSvUse.R = 0
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 2
-        Obvod(10) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
+        Vynulovat_Pusek(Us)
+        Us.I = 6
+        Us.Tvar = 1
+        Us.X1 = F
+        Us.Y1 = B + Rv
+        Us.X2 = A
+        Us.Y2 = B + Rv
+        Us.R = 0
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 2
+        Obvod(6) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 7
+        Us.Tvar = 9
+        Us.X1 = A
+        Us.Y1 = B + Rv
+        Us.X2 = A + Rv
+        Us.Y2 = B
+        Us.R = Rv
+        Us.Xs = A
+        Us.Ys = B
+        Us.Poloha = 0
+        Obvod(7) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 8
+        Us.Tvar = 1
+        Us.X1 = A + Rv
+        Us.Y1 = B
+        Us.X2 = A + Rv
+        Us.Y2 = 0
+        Us.R = 0
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 1
+        Obvod(8) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 9
+        Us.Tvar = 9
+        Us.X1 = A + Rv
+        Us.Y1 = 0
+        Us.X2 = A
+        Us.Y2 = -Rv
+        Us.R = Rv
+        Us.Xs = A
+        Us.Ys = 0
+        Us.Poloha = 0
+        Obvod(9) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 10
+        Us.Tvar = 1
+        Us.X1 = A
+        Us.Y1 = -Rv
+        Us.X2 = 0
+        Us.Y2 = -Rv
+        Us.R = 0
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 2
+        Obvod(10) = Us
+        Vynulovat_Pusek(Us)
         ' Ends at (-Rv, 0), the start of segment 1.
-        UlnSvUse.I = 11
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = 0
-        UlnSvUse.Y1 = -Rv
-        UlnSvUse.X2 = -Rv
-        UlnSvUse.Y2 = 0
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 0
-        Obvod(11) = UlnSvUse
+        Us.I = 11
+        Us.Tvar = 9
+        Us.X1 = 0
+        Us.Y1 = -Rv
+        Us.X2 = -Rv
+        Us.Y2 = 0
+        Us.R = Rv
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 0
+        Obvod(11) = Us
     End Sub
 
     Public Sub Vypocet_tvaru_L_Zrc()
@@ -274,19 +274,19 @@ Module Module_Zk_vypocty_L
     ''' origin.
     ''' </summary>
     Public Sub Vypoc_tvar_L_Zrc_Vzn(ByVal A As Single, ByVal B As Single, ByVal C As Single, ByVal D As Single, ByVal E As Single, ByVal F As Single, ByVal Rv As Single)
-        Dim UlnSvUse As New Usek
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 1
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = Rv
-        UlnSvUse.Y1 = 0
-        UlnSvUse.X2 = Rv
-        UlnSvUse.Y2 = -C
-        UlnSvUse.R = 0
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 1
-        Obvod(1) = UlnSvUse
+        Dim Us As Usek
+        Vynulovat_Pusek(Us)
+        Us.I = 1
+        Us.Tvar = 1
+        Us.X1 = Rv
+        Us.Y1 = 0
+        Us.X2 = Rv
+        Us.Y2 = -C
+        Us.R = 0
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 1
+        Obvod(1) = Us
         ' Slots 2 to 5 must join (Rv, -C), where segment 1 ends, to (-F, -B - Rv), where segment 6
         ' starts.
         Vypocet_L_Zrc_Vzn(Obvod(2), Obvod(3), Obvod(4), Obvod(5), Rv, E, F, 0, -C)
@@ -294,79 +294,79 @@ Module Module_Zk_vypocty_L
         Obvod(3).I = 3
         Obvod(4).I = 4
         Obvod(5).I = 5
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 6
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = -F
-        UlnSvUse.Y1 = -B - Rv
-        UlnSvUse.X2 = -A
-        UlnSvUse.Y2 = -B - Rv
-        UlnSvUse.R = 0
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 2
-        Obvod(6) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 7
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = -A
-        UlnSvUse.Y1 = -B - Rv
-        UlnSvUse.X2 = -A - Rv
-        UlnSvUse.Y2 = -B
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = -A
-        UlnSvUse.Ys = -B
-        UlnSvUse.Poloha = 0
-        Obvod(7) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 8
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = -A - Rv
-        UlnSvUse.Y1 = -B
-        UlnSvUse.X2 = -A - Rv
-        UlnSvUse.Y2 = 0
-        UlnSvUse.R = 0
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 1
-        Obvod(8) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 9
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = -A - Rv
-        UlnSvUse.Y1 = 0
-        UlnSvUse.X2 = -A
-        UlnSvUse.Y2 = Rv
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = -A
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 0
-        Obvod(9) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
-        UlnSvUse.I = 10
-        UlnSvUse.Tvar = 1
-        UlnSvUse.X1 = -A
-        UlnSvUse.Y1 = Rv
-        UlnSvUse.X2 = 0
-        UlnSvUse.Y2 = Rv
-        UlnSvUse.R = 0
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 2
-        Obvod(10) = UlnSvUse
-        Vynulovat_Pusek(UlnSvUse)
+        Vynulovat_Pusek(Us)
+        Us.I = 6
+        Us.Tvar = 1
+        Us.X1 = -F
+        Us.Y1 = -B - Rv
+        Us.X2 = -A
+        Us.Y2 = -B - Rv
+        Us.R = 0
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 2
+        Obvod(6) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 7
+        Us.Tvar = 9
+        Us.X1 = -A
+        Us.Y1 = -B - Rv
+        Us.X2 = -A - Rv
+        Us.Y2 = -B
+        Us.R = Rv
+        Us.Xs = -A
+        Us.Ys = -B
+        Us.Poloha = 0
+        Obvod(7) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 8
+        Us.Tvar = 1
+        Us.X1 = -A - Rv
+        Us.Y1 = -B
+        Us.X2 = -A - Rv
+        Us.Y2 = 0
+        Us.R = 0
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 1
+        Obvod(8) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 9
+        Us.Tvar = 9
+        Us.X1 = -A - Rv
+        Us.Y1 = 0
+        Us.X2 = -A
+        Us.Y2 = Rv
+        Us.R = Rv
+        Us.Xs = -A
+        Us.Ys = 0
+        Us.Poloha = 0
+        Obvod(9) = Us
+        Vynulovat_Pusek(Us)
+        Us.I = 10
+        Us.Tvar = 1
+        Us.X1 = -A
+        Us.Y1 = Rv
+        Us.X2 = 0
+        Us.Y2 = Rv
+        Us.R = 0
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 2
+        Obvod(10) = Us
+        Vynulovat_Pusek(Us)
         ' Ends at (Rv, 0), the start of segment 1.
-        UlnSvUse.I = 11
-        UlnSvUse.Tvar = 9
-        UlnSvUse.X1 = 0
-        UlnSvUse.Y1 = Rv
-        UlnSvUse.X2 = Rv
-        UlnSvUse.Y2 = 0
-        UlnSvUse.R = Rv
-        UlnSvUse.Xs = 0
-        UlnSvUse.Ys = 0
-        UlnSvUse.Poloha = 0
-        Obvod(11) = UlnSvUse
+        Us.I = 11
+        Us.Tvar = 9
+        Us.X1 = 0
+        Us.Y1 = Rv
+        Us.X2 = Rv
+        Us.Y2 = 0
+        Us.R = Rv
+        Us.Xs = 0
+        Us.Ys = 0
+        Us.Poloha = 0
+        Obvod(11) = Us
     End Sub
     Public Sub Vypocet_tvaru_L_Zrc_Vzn()
         If Pudorys.Zkusebni = True Then
