@@ -141,7 +141,7 @@ Module Module_Zk_vypocty_L
     ''' Same kind of outline in x ≥ 0, y ≥ 0. Segment 1 runs up x = -Rv from 0 to C, and the arcs
     ''' turn around (A, B), (A, 0) and the origin.
     ''' </summary>
-    Public Sub Vypoc_tvar_L_Zrc(ByVal A As Single, ByVal B As Single, ByVal C As Single, ByVal ByValD As Single, ByVal E As Single, ByVal F As Single, ByVal Rv As Single)
+    Public Sub Vypoc_tvar_L_Zrc(ByVal A As Single, ByVal B As Single, ByVal C As Single, ByVal D As Single, ByVal E As Single, ByVal F As Single, ByVal Rv As Single)
         Dim Us As Usek
         'Zacatek
         Vynulovat_Pusek(Us)
