@@ -105,33 +105,33 @@ Module Module_Zk_vypocty_L
     ''' </summary>
     Public Sub Vypocet_tvaru_L_Vzn()
         If Pudorys.Zkusebni = True Then
-            Dim pa As Single
-            Dim pb As Single
-            Dim pc As Single
-            Dim pd As Single
-            Dim pe As Single
-            Dim pf As Single
-            Dim px As Single
-            Dim pr As Single
-            pa = Pudorys.Px01
-            pb = Pudorys.Px02
-            pc = Pudorys.Px03
-            pd = Pudorys.Px04
+            Dim A As Single
+            Dim B As Single
+            Dim C As Single
+            Dim D As Single
+            Dim E As Single
+            Dim F As Single
+            Dim H1 As Single
+            Dim Rv As Single
+            A = Pudorys.Px01
+            B = Pudorys.Px02
+            C = Pudorys.Px03
+            D = Pudorys.Px04
             ' Example: A=1000, B=800, C=300, D=400 gives E=500, F=600.
-            pe = pb - pc
-            pf = pa - pd
-            px = Pudorys.Hp1
-            ' The corner radius is three layer heights, e.g. Hp1=50 gives Rv=150.
-            pr = 3 * px
+            E = B - C
+            F = A - D
+            H1 = Pudorys.Hp1
+            ' The corner radius is three building heights, e.g. Hp1=50 gives Rv=150.
+            Rv = 3 * H1
             Beep()
-            Vypoc_tvar_L_Vzn(pa, pb, pc, pd, pe, pf, pr)
+            Vypoc_tvar_L_Vzn(A, B, C, D, E, F, Rv)
             ' Obvod is overwritten by the next call, so it must be copied out before the second
             ' computation.
             For i = 1 To N_o
                 OblastP(i) = Obvod(i)
             Next
             ' The second outline uses the fixed radius 250 and is stored in OblastN.
-            Vypoc_tvar_L_Vzn(pa, pb, pc, pd, pe, pf, 250)
+            Vypoc_tvar_L_Vzn(A, B, C, D, E, F, 250)
             For i = 1 To N_o
                 OblastN(i) = Obvod(i)
             Next
@@ -241,29 +241,29 @@ Module Module_Zk_vypocty_L
     Public Sub Vypocet_tvaru_L_Zrc()
 
         If Pudorys.Zkusebni = True Then
-            Dim pa As Single
-            Dim pb As Single
-            Dim pc As Single
-            Dim pd As Single
-            Dim pe As Single
-            Dim pf As Single
-            Dim px As Single
-            Dim pr As Single
-            pa = Pudorys.Px01
-            pb = Pudorys.Px02
-            pc = Pudorys.Px03
-            pd = Pudorys.Px04
-            pe = pb - pc
-            pf = pa - pd
-            px = Pudorys.Hp1
-            pr = 3 * px
+            Dim A As Single
+            Dim B As Single
+            Dim C As Single
+            Dim D As Single
+            Dim E As Single
+            Dim F As Single
+            Dim H1 As Single
+            Dim Rv As Single
+            A = Pudorys.Px01
+            B = Pudorys.Px02
+            C = Pudorys.Px03
+            D = Pudorys.Px04
+            E = B - C
+            F = A - D
+            H1 = Pudorys.Hp1
+            Rv = 3 * H1
             Beep()
             Beep()
-            Vypoc_tvar_L_Zrc(pa, pb, pc, pd, pe, pf, 3 * px)
+            Vypoc_tvar_L_Zrc(A, B, C, D, E, F, Rv)
             For i = 1 To N_o
                 OblastP(i) = Obvod(i)
             Next
-            Vypoc_tvar_L_Zrc(pa, pb, pc, pd, pe, pf, 250)
+            Vypoc_tvar_L_Zrc(A, B, C, D, E, F, 250)
             For i = 1 To N_o
                 OblastN(i) = Obvod(i)
             Next
@@ -370,30 +370,30 @@ Module Module_Zk_vypocty_L
     End Sub
     Public Sub Vypocet_tvaru_L_Zrc_Vzn()
         If Pudorys.Zkusebni = True Then
-            Dim pa As Single
-            Dim pb As Single
-            Dim pc As Single
-            Dim pd As Single
-            Dim pe As Single
-            Dim pf As Single
-            Dim px As Single
-            Dim pr As Single
-            pa = Pudorys.Px01
-            pb = Pudorys.Px02
-            pc = Pudorys.Px03
-            pd = Pudorys.Px04
-            pe = pb - pc
-            pf = pa - pd
-            px = Pudorys.Hp1
-            pr = 3 * px
+            Dim A As Single
+            Dim B As Single
+            Dim C As Single
+            Dim D As Single
+            Dim E As Single
+            Dim F As Single
+            Dim H1 As Single
+            Dim Rv As Single
+            A = Pudorys.Px01
+            B = Pudorys.Px02
+            C = Pudorys.Px03
+            D = Pudorys.Px04
+            E = B - C
+            F = A - D
+            H1 = Pudorys.Hp1
+            Rv = 3 * H1
             Beep()
             Beep()
             Beep()
-            Vypoc_tvar_L_Zrc_Vzn(pa, pb, pc, pd, pe, pf, 3 * px)
+            Vypoc_tvar_L_Zrc_Vzn(A, B, C, D, E, F, Rv)
             For i = 1 To N_o
                 OblastP(i) = Obvod(i)
             Next
-            Vypoc_tvar_L_Zrc_Vzn(pa, pb, pc, pd, pe, pf, 250)
+            Vypoc_tvar_L_Zrc_Vzn(A, B, C, D, E, F, 250)
             For i = 1 To N_o
                 OblastN(i) = Obvod(i)
             Next
