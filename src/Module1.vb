@@ -80,7 +80,7 @@ Module Module1
         Dim Xs As Single 'střed kružnice x je-li na stěně
         Dim Ys As Single 'střed kružnice y je-li na stěně
         Dim R As Single '= 0 úsek, <> 0 poloměr
-        Dim 日 As Boolean '= true střed kružnice na stěně, false střed kružnice na ose cesty
+        Dim Stred_na_stene As Boolean '= true střed kružnice na stěně, false střed kružnice na ose cesty
         Dim Xv1 As Single
         Dim Yv1 As Single
         Dim Xv2 As Single
