@@ -288,7 +288,7 @@ Public Class Vykres
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim i, Uhel, Zacatek As Integer
-        Dim St_1, St_Ys As Byte
+        Dim St_1, St_2 As Byte
         For i = 1 To N_o
             If OblastP(i).Tvar = 1 Then
                 Grafika.DrawLine(ObrysP, B_X(OblastP(i).X1), B_Y(OblastP(i).Y1), B_X(OblastP(i).X2), B_Y(OblastP(i).Y2))
@@ -310,16 +310,16 @@ Public Class Vykres
                     End If
                     'Stop bod oblouku
                     If .X2 + 0.0001 > .Xs And .X2 - 0.0001 < .Xs Then
-                        St_Ys = 1
+                        St_2 = 1
                     Else
                         If .Y2 + 0.0001 > .Ys And .Y2 - 0.0001 < .Ys Then
-                            St_Ys = 2
-                        Else : St_Ys = 0
+                            St_2 = 2
+                        Else : St_2 = 0
                         End If
                     End If
                     ' Start i Stop bod leží na osách X, Y
                     If St_1 = 2 Then
-                        If St_Ys = 1 Then
+                        If St_2 = 1 Then
                             Uhel = 90
                             If .X1 < .Xs Then
                                 Zacatek = 180
@@ -328,7 +328,7 @@ Public Class Vykres
                                 Zacatek = 0
                             End If
                         End If
-                        If St_Ys = 0 Then
+                        If St_2 = 0 Then
                             ' Uk is in radians and is converted to degrees, rounded to whole
                             ' degrees when stored. Example: Uk = π/4 gives 45.
                             Uhel = 180 * OblastP(i).Uk / Math.PI
@@ -342,7 +342,7 @@ Public Class Vykres
                     End If
                     ' Start i Stop bod leží na osách X, Y
                     If St_1 = 1 Then
-                        If St_Ys = 2 Then
+                        If St_2 = 2 Then
                             Uhel = 90
                             If .Y1 > .Ys Then
                                 Zacatek = 270
@@ -351,7 +351,7 @@ Public Class Vykres
                                 Zacatek = 90
                             End If
                         End If
-                        If St_Ys = 0 Then
+                        If St_2 = 0 Then
                             Uhel = 180 * OblastP(i).Uk / Math.PI
                             If .Y1 > .Ys Then
                                 Zacatek = 270
@@ -364,7 +364,7 @@ Public Class Vykres
                     ' Start leží v bodě
                     If St_1 = 0 Then
                         Uhel = 180 * OblastP(i).Uk / Math.PI
-                        If St_Ys = 2 Then
+                        If St_2 = 2 Then
                             If .X2 < .Xs Then
                                 Zacatek = 180 - Uhel
                             End If
@@ -372,7 +372,7 @@ Public Class Vykres
                                 Zacatek = 360 - Uhel
                             End If
                         End If
-                        If St_Ys = 1 Then
+                        If St_2 = 1 Then
                             If .Y2 < .Ys Then
                                 Zacatek = 90 - Uhel
                             End If
@@ -397,7 +397,7 @@ Public Class Vykres
     ''' </summary>
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim i, Uhel, Zacatek As Integer
-        Dim St_1, St_Ys As Byte
+        Dim St_1, St_2 As Byte
         For i = 1 To N_o
             If OblastN(i).Tvar = 1 Then
                 Grafika.DrawLine(ObrysN, B_X(OblastN(i).X1), B_Y(OblastN(i).Y1), B_X(OblastN(i).X2), B_Y(OblastN(i).Y2))
@@ -419,16 +419,16 @@ Public Class Vykres
                     End If
                     'Stop bod oblouku
                     If .X2 + 0.0001 > .Xs And .X2 - 0.0001 < .Xs Then
-                        St_Ys = 1
+                        St_2 = 1
                     Else
                         If .Y2 + 0.0001 > .Ys And .Y2 - 0.0001 < .Ys Then
-                            St_Ys = 2
-                        Else : St_Ys = 0
+                            St_2 = 2
+                        Else : St_2 = 0
                         End If
                     End If
                     ' Start i Stop bod leží na osách X, Y
                     If St_1 = 2 Then
-                        If St_Ys = 1 Then
+                        If St_2 = 1 Then
                             Uhel = 90
                             If .X1 < .Xs Then
                                 Zacatek = 180
@@ -437,7 +437,7 @@ Public Class Vykres
                                 Zacatek = 0
                             End If
                         End If
-                        If St_Ys = 0 Then
+                        If St_2 = 0 Then
                             Uhel = 180 * OblastN(i).Uk / Math.PI
                             If .X1 < .Xs Then
                                 Zacatek = 180
@@ -449,7 +449,7 @@ Public Class Vykres
                     End If
                     ' Start i Stop bod leží na osách X, Y
                     If St_1 = 1 Then
-                        If St_Ys = 2 Then
+                        If St_2 = 2 Then
                             Uhel = 90
                             If .Y1 > .Ys Then
                                 Zacatek = 270
@@ -458,7 +458,7 @@ Public Class Vykres
                                 Zacatek = 90
                             End If
                         End If
-                        If St_Ys = 0 Then
+                        If St_2 = 0 Then
                             Uhel = 180 * OblastN(i).Uk / Math.PI
                             If .Y1 > .Ys Then
                                 Zacatek = 270
@@ -471,7 +471,7 @@ Public Class Vykres
                     ' Start leží v bodě
                     If St_1 = 0 Then
                         Uhel = 180 * OblastN(i).Uk / Math.PI
-                        If St_Ys = 2 Then
+                        If St_2 = 2 Then
                             If .X2 < .Xs Then
                                 Zacatek = 180 - Uhel
                             End If
@@ -479,7 +479,7 @@ Public Class Vykres
                                 Zacatek = 360 - Uhel
                             End If
                         End If
-                        If St_Ys = 1 Then
+                        If St_2 = 1 Then
                             If .Y2 < .Ys Then
                                 Zacatek = 90 - Uhel
                             End If
