@@ -17,9 +17,7 @@ Public Class Vykres
     ''' The +5 is the left margin.
     ''' </summary>
     Public Function B_X(ByVal X As Single) As Integer
-        Dim pc_x_2 As Single
-        pc_x_2 = X * Meritko
-        B_X = CInt(Pc_X + pc_x_2) + 5
+        B_X = CInt(Pc_X + X * Meritko) + 5
     End Function
     ''' <summary>
     ''' Plan Y to window pixels, with Y flipped so that up in the plan is up on screen. Example:
@@ -27,26 +25,21 @@ Public Class Vykres
     ''' button row.
     ''' </summary>
     Public Function B_Y(ByVal Y As Single) As Integer
-        Dim pc_y_2 As Single
-        pc_y_2 = Y * Meritko
-        B_Y = CInt(Pc_Y - pc_y_2) + 30
+        B_Y = CInt(Pc_Y - Y * Meritko) + 30
     End Function
     ''' <summary>
     ''' Scales a length, such as a radius, with no origin shift. It is rounded to a whole pixel on
     ''' return.
     ''' </summary>
     Public Function Ro(ByVal R As Single) As Integer
-        R = R * Meritko
-        Ro = R
+        Ro = R * Meritko
     End Function
     ''' <summary>
     ''' Same as Ro, but halved after scaling. Example: R = 7 with Meritko = 1 gives 3.5, returned
     ''' rounded.
     ''' </summary>
     Public Function Ro_2(ByVal R As Single) As Integer
-        R = R * Meritko
-        R = R / 2
-        Ro_2 = R
+        Ro_2 = R * Meritko / 2
     End Function
     Dim Meritko As Single
     Dim Pc_X, Pc_Y As Single
@@ -122,13 +115,12 @@ Public Class Vykres
         Grafika.DrawLine(ObrysB, B_X(a), B_Y(-b / 2), B_X(0), B_Y(-b / 2))
     End Sub
     Public Sub Vykr_L()
-        Dim a, b, c, d, e, f As Single
+        Dim a, b, c, d, e As Single
         a = Pudorys.Px01
         b = Pudorys.Px02
         c = Pudorys.Px03
         d = Pudorys.Px04
         e = b - c
-        f = a - d
         ' A trial plan is drawn where its outlines lie: 1 upside down (x -> -x, y -> -y), 2
         ' mirrored (x -> a - x), 3 mirrored upside down (x -> x - a, y -> -y).
         Dim Sx, Ox, Sy As Single
@@ -155,16 +147,13 @@ Public Class Vykres
     ''' depths f, e and g are measured downward.
     ''' </summary>
     Public Sub Vykr_T()
-        Dim a, b, c, d, e, f, g, h, i As Single
+        Dim a, b, d, e, f, g As Single
         a = Pudorys.Px01
         b = Pudorys.Px02
-        c = Pudorys.Px03
         d = Pudorys.Px04
         e = Pudorys.Px05
         f = Pudorys.Px06
         g = Pudorys.Px07
-        h = e - g
-        i = e - f
         Grafika.DrawLine(ObrysB, B_X(0), B_Y(0), B_X(a), B_Y(0))
         Grafika.DrawLine(ObrysB, B_X(a), B_Y(0), B_X(a), B_Y(-f))
         Grafika.DrawLine(ObrysB, B_X(a), B_Y(-f), B_X(a - d), B_Y(-f))
@@ -175,16 +164,13 @@ Public Class Vykres
         Grafika.DrawLine(ObrysB, B_X(0), B_Y(-g), B_X(0), B_Y(0))
     End Sub
     Public Sub Vykr_U()
-        Dim a, b, c, d, e, f, g, h, i As Single
+        Dim a, b, c, d, e, f As Single
         a = Pudorys.Px01
         b = Pudorys.Px02
         c = Pudorys.Px03
         d = Pudorys.Px04
         e = Pudorys.Px05
         f = Pudorys.Px06
-        g = c - d
-        h = a - e - f
-        i = b - d
         Grafika.DrawLine(ObrysB, B_X(0), B_Y(0), B_X(0), B_Y(c))
         Grafika.DrawLine(ObrysB, B_X(0), B_Y(c), B_X(f), B_Y(c))
         Grafika.DrawLine(ObrysB, B_X(f), B_Y(c), B_X(f), B_Y(d))
@@ -201,18 +187,15 @@ Public Class Vykres
     ''' b and a - d.
     ''' </summary>
     Public Sub Vykr_K()
-        Dim a, b, c, d, e, f, g, h, i, j, k As Single
+        Dim a, b, d, f, g, h, i, j As Single
         a = Pudorys.Px01
         b = Pudorys.Px02
-        c = Pudorys.Px03
         d = Pudorys.Px04
-        e = Pudorys.Px05
         f = Pudorys.Px06
         g = Pudorys.Px07
         h = Pudorys.Px08
         i = Pudorys.Px09
         j = Pudorys.Px10
-        k = Pudorys.Px11
         Grafika.DrawLine(ObrysB, B_X(0), B_Y(-g / 2), B_X(0), B_Y(g / 2))
         Grafika.DrawLine(ObrysB, B_X(0), B_Y(g / 2), B_X(i), B_Y(g / 2))
         Grafika.DrawLine(ObrysB, B_X(i), B_Y(g / 2), B_X(i), B_Y((g / 2) + h))
