@@ -11,7 +11,6 @@ Module Vypoc_Ploche_Str
     ''' </summary>
     Public Sub Vypoc_ctyruhelnik(ByVal A As Single, ByVal B As Single,
                                  ByVal R As Single)
-        Dim Znak As Integer
         Dim Us As Usek
 
         Vynulovat_Pusek(Us)
@@ -168,7 +167,7 @@ Module Vypoc_Ploche_Str
     Public Sub Vypocet_ctyruhelniku()
 
         Dim A, B, H1, Rv As Single
-        Dim J, Mx, My As Integer
+        Dim J As Integer
 
         A = Pudorys.Px01
         B = Pudorys.Px02
@@ -330,7 +329,7 @@ Module Vypoc_Ploche_Str
     ''' </summary>
     Public Sub Vypocet_tvaru_L()
         Dim A, B, C, D, E, F, H1, Rv As Single
-        Dim J, Mx, My As Integer
+        Dim J As Integer
 
         A = Pudorys.Px01
         B = Pudorys.Px02
@@ -512,8 +511,8 @@ Module Vypoc_Ploche_Str
 
         ' CH and J are the stem lengths below the left and right wings. Example E = 25, F = 10, G
         ' = 12 gives CH = 13 and J = 15.
-        Dim A, B, C, D, E, F, G, H1, H2, CH, J, Rv As Single
-        Dim My, Mx, Iy, Ix As Integer
+        Dim A, B, C, D, E, F, G, H1, CH, J, Rv As Single
+        Dim My, Mx As Integer
 
         A = Pudorys.Px01
         B = Pudorys.Px02
@@ -689,7 +688,7 @@ Module Vypoc_Ploche_Str
     Public Sub Vypocet_tvaru_Kriz()
         ' Arguments bind by position in the call below. H lands in the parameter K, K in M, M in N
         ' and N in O.
-        Dim A, B, C, D, E, F, G, H, H1, K, M, N, O,
+        Dim A, B, C, D, E, F, G, H, H1, K, M, N,
             Rv As Single
 
         Dim Mx, My As Integer
@@ -739,7 +738,7 @@ Module Vypoc_Ploche_Str
                             ByVal G As Single, ByVal K As Single,
                             ByVal M As Single, ByVal Rv As Single)
         Dim Us As Usek
-        Dim Dopocten_v_Z, Konec_Z, Poloha_Z As Boolean
+        Dim Dopocten_v_Z, Konec_Z As Boolean
 
         Vynulovat_Pusek(Us)
 
@@ -950,7 +949,7 @@ Module Vypoc_Ploche_Str
         ' Example A = 40, B = 20, C = 20, D = 8, E = 10, F = 12 gives G = 12, H = 18 and K = 12.
         ' In the call, arguments bind by position: H lands in the parameter K and K in M.
         Dim A, B, C, D, E, F, G, H, K,
-        H1, M, Rv As Single
+        H1, Rv As Single
 
         Dim My, Mx As Integer
 
@@ -1001,7 +1000,7 @@ Module Vypoc_Ploche_Str
                            ByVal Rv As Single)
 
         Dim Us As Usek
-        Dim Dopocten_v_Z, Dopocten_v_V, Konec_Z, Konec_V, Poloha_V, Poloha_Z As Boolean
+        Dim Dopocten_v_Z, Dopocten_v_V, Konec_Z, Konec_V As Boolean
 
         Vynulovat_Pusek(Us)
 
@@ -1310,7 +1309,7 @@ Module Vypoc_Ploche_Str
 
     Public Sub Vypocet_tvaru_H()
         Dim A, B, C, D, E, Eh, Ed, Fh, Fd, F,
-            G, H, H1, H2, K, N, M, O, P, Q, Rv As Single
+            G, H, H1, K, N, M, O, P, Q, Rv As Single
         Dim X, Y As Integer
 
 
