@@ -2,7 +2,6 @@ Imports System.Math
 
 Public Class Vypocet_SbP
 
-    Dim Iu As UInt16
     Dim S As Single
     Dim Us As Usek
 
@@ -80,7 +79,7 @@ Public Class Vypocet_SbP
                     'plocha:'
                     S = dx * dy
                     'plocha krajního kruhu:'
-                    Pk = 3.141592653589793 * Us.R ^ 2 / 4
+                    Pk = PI * Us.R ^ 2 / 4
                     'celková plocha:'
                     S = S + Pk
                 End If
@@ -105,7 +104,7 @@ Public Class Vypocet_SbP
                     S = dx * dy
                     'plocha kruhového výseku, pouze jedné z ploch:'
                     'plocha celková:'
-                    S = S + 3.141592653589793 * Us.R ^ 2 / 4
+                    S = S + PI * Us.R ^ 2 / 4
                 End If
 
                 If U2 = 1 Then
