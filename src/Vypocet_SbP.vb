@@ -13,7 +13,7 @@ Public Class Vypocet_SbP
     Sub Vypocet_pl_pod_useckou()
 
         S = 0
-        Dim dx, dy, dz As Single        'Dù, dY, dZ lomené délky
+        Dim dx, dy, dz As Single        'Dů, dY, dZ lomené délky
         dx = Abs(Us.X2 - Us.X1)
         If Abs(Us.Y1) <= Abs(Us.Y2) Then
             dy = Abs(Us.Y1)
@@ -40,16 +40,16 @@ Public Class Vypocet_SbP
         S = 0
         Dim Pk As Single
         Dim dx, dy As Single
-        Dim U1, U2 As Byte 'umístìní jednotlivých bodù 1 - X, 2 - Y
+        Dim U1, U2 As Byte 'umístění jednotlivých bodů 1 - X, 2 - Y
 
-        'U1 - umístìní bodu 1, U2 - umístìní bodu 2:
+        'U1 - umístění bodu 1, U2 - umístění bodu 2:
         If Us.X1 + 0.0001 > Us.Xs And Us.X1 - 0.0001 < Us.Xs Then
             U1 = 1 'na ose y
         Else
             If Us.Y1 + 0.0001 > Us.Ys And Us.Y1 - 0.0001 < Us.Ys Then
                 U1 = 2 'na ose x'
             Else
-                U1 = 0 'v nìktrém kvadrantu'
+                U1 = 0 'v něktrém kvadrantu'
             End If
         End If
 
@@ -59,7 +59,7 @@ Public Class Vypocet_SbP
             If Us.Y2 + 0.0001 > Us.Ys And Us.Y2 - 0.0001 < Us.Ys Then
                 U2 = 2 'na ose x'
             Else
-                U2 = 0 'v nìktrém kvadrantu'
+                U2 = 0 'v něktrém kvadrantu'
             End If
         End If
 
@@ -86,7 +86,7 @@ Public Class Vypocet_SbP
 
                 If U2 = 2 Then
                     'kruhový výsek přechází až do dalšího kvadrantu:'
-                    'Žádná SbP nevznikne. Zábìr pøechází až do další plochy '
+                    'Žádná SbP nevznikne. Záběr přechází až do další plochy '
 
                 End If
             End If
@@ -108,7 +108,7 @@ Public Class Vypocet_SbP
                 End If
 
                 If U2 = 1 Then
-                    'kruhový výsek pøechází až do další plochy, žádná SbP nevznikne. Zábìr pøechází až do dalšího kvadrantu
+                    'kruhový výsek přechází až do další plochy, žádná SbP nevznikne. Záběr přechází až do dalšího kvadrantu
                 End If
 
             End If
@@ -119,7 +119,7 @@ Public Class Vypocet_SbP
             'jeden bod je na ose, mimo osu, nebo oba mimo osy
             If U1 = 2 Then
                 'od osy x:'
-                dx = Abs(Us.X2 - Us.X1) 'vzdálensot rovnobìžky s osou x
+                dx = Abs(Us.X2 - Us.X1) 'vzdálensot rovnoběžky s osou x
                 dy = Abs(Us.Y1)        'minimální vzdálenost od osy
                 'plocha úseku:'
                 S = dx * dy
@@ -127,54 +127,54 @@ Public Class Vypocet_SbP
                 S = S + Us.R ^ 2 * Us.Uk / 2
                 ' ukon decides whether Pl is added or removed; a result at or below zero is later
                 ' dropped by the caller.
-                If Us.ukon = True Then 'pøidávám druhý obdélník
+                If Us.ukon = True Then 'přidávám druhý obdélník
                     S = S + Us.Pl
                 Else
-                    S = S - Us.Pl      'odeèítám druhý obdélník
+                    S = S - Us.Pl      'odečítám druhý obdélník
                 End If
 
             End If
             If U2 = 2 Then
                 'od osy x:'
-                dx = Abs(Us.X2 - Us.X1) 'vzdálensot rovnobìžky s osou x
+                dx = Abs(Us.X2 - Us.X1) 'vzdálensot rovnoběžky s osou x
                 dy = Abs(Us.Y2)        'minimální vzdálenost od osy
                 'plocha úseku:'
                 S = dx * dy
                 'plocha kruhového výseku bez obdélníkového:'
                 S = S + Us.R ^ 2 * Us.Uk / 2
-                If Us.ukon = True Then 'pøidávám druhý obdélník
+                If Us.ukon = True Then 'přidávám druhý obdélník
                     S = S + Us.Pl
                 Else
-                    S = S - Us.Pl      'odeèítám druhý obdélník
+                    S = S - Us.Pl      'odečítám druhý obdélník
                 End If
 
             End If
             If U1 = 1 Then
                 'od osy y:'
-                dx = Abs(Us.X2 - Us.X1) 'vzdálensot rovnobìžky s osou y
+                dx = Abs(Us.X2 - Us.X1) 'vzdálensot rovnoběžky s osou y
                 dy = Abs(Us.Y2)        'minimální vzdálenost od osy
                 'plocha úseku:'
                 S = dx * dy
                 'plocha kruhového výseku bez obdélníkového:'
                 S = S + Us.R ^ 2 * Us.Uk / 2
-                If Us.ukon = True Then 'pøidávám druhý obdélník
+                If Us.ukon = True Then 'přidávám druhý obdélník
                     S = S + Us.Pl
                 Else
-                    S = S - Us.Pl      'odeèítám druhý obdélník
+                    S = S - Us.Pl      'odečítám druhý obdélník
                 End If
             End If
             If U2 = 1 Then
                 'od osy y:'
-                dx = Abs(Us.X2 - Us.X1) 'vzdálensot rovnobìžky s osou y
+                dx = Abs(Us.X2 - Us.X1) 'vzdálensot rovnoběžky s osou y
                 dy = Abs(Us.Y1)        'minimální vzdálenost od osy
                 'plocha úseku:'
                 S = dx * dy
                 'plocha kruhového výseku bez obdélníkového:'
                 S = S + Us.R ^ 2 * Us.Uk / 2
-                If Us.ukon = True Then 'pøidávám druhý obdélník
+                If Us.ukon = True Then 'přidávám druhý obdélník
                     S = S + Us.Pl
                 Else
-                    S = S - Us.Pl      'odeèítám druhý obdélník
+                    S = S - Us.Pl      'odečítám druhý obdélník
                 End If
 
             End If
