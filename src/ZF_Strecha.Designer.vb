@@ -25,7 +25,7 @@ Partial Class ZF_Strecha
         Me.Button1 = New System.Windows.Forms.Button()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.TvarStřechyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.PlocToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PlocháStřechaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SedlováStřechaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ValbováAPolovalbováStřechaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PultováStřechaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -57,16 +57,16 @@ Partial Class ZF_Strecha
         '
         'TvarStřechyToolStripMenuItem
         '
-        Me.TvarStřechyToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PlocToolStripMenuItem, Me.SedlováStřechaToolStripMenuItem, Me.ValbováAPolovalbováStřechaToolStripMenuItem, Me.PultováStřechaToolStripMenuItem, Me.ObláStřechaPřibližnýVýpočetToolStripMenuItem})
+        Me.TvarStřechyToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PlocháStřechaToolStripMenuItem, Me.SedlováStřechaToolStripMenuItem, Me.ValbováAPolovalbováStřechaToolStripMenuItem, Me.PultováStřechaToolStripMenuItem, Me.ObláStřechaPřibližnýVýpočetToolStripMenuItem})
         Me.TvarStřechyToolStripMenuItem.Name = "TvarStřechyToolStripMenuItem"
         Me.TvarStřechyToolStripMenuItem.Size = New System.Drawing.Size(258, 33)
         Me.TvarStřechyToolStripMenuItem.Text = "Zadání tvaru střechy"
         '
-        'PlocToolStripMenuItem
+        'PlocháStřechaToolStripMenuItem
         '
-        Me.PlocToolStripMenuItem.Name = "PlocToolStripMenuItem"
-        Me.PlocToolStripMenuItem.Size = New System.Drawing.Size(467, 34)
-        Me.PlocToolStripMenuItem.Text = "Plochá střecha"
+        Me.PlocháStřechaToolStripMenuItem.Name = "PlocháStřechaToolStripMenuItem"
+        Me.PlocháStřechaToolStripMenuItem.Size = New System.Drawing.Size(467, 34)
+        Me.PlocháStřechaToolStripMenuItem.Text = "Plochá střecha"
         '
         'SedlováStřechaToolStripMenuItem
         '
@@ -126,7 +126,7 @@ Partial Class ZF_Strecha
     Friend WithEvents Button1 As System.Windows.Forms.Button
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents TvarStřechyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents PlocToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PlocháStřechaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SedlováStřechaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ValbováAPolovalbováStřechaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PultováStřechaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

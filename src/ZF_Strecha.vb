@@ -16,7 +16,7 @@ Public Class ZF_Strecha
         End If
     End Sub
 
-    Private Sub PlocToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlocToolStripMenuItem.Click
+    Private Sub PlocháStřechaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PlocháStřechaToolStripMenuItem.Click
         'výpočet ploché střechy
         Call Vypoc_Ploche_Str.Vypocet_ploché_strechy()
 

@@ -41,7 +41,7 @@ Public Class ProgramTests
         Ulozit(1, 8, 0, 40, 20)
         Using z As New ZF_Strecha()
             z.Show()
-            z.PlocToolStripMenuItem.PerformClick()
+            z.PlocháStřechaToolStripMenuItem.PerformClick()
             Assert.Equal("Plochá střecha - zadáno", z.Label1.Text)
             Assert.True(Z_Strecha)
             Assert.Equal(10, N_o)
@@ -49,7 +49,7 @@ Public Class ProgramTests
             Assert.Equal(-250.0F, OblastN(1).X1)
 
             Pudorys.TypP = 0
-            z.PlocToolStripMenuItem.PerformClick()
+            z.PlocháStřechaToolStripMenuItem.PerformClick()
             Assert.Equal("NEZADÁNO", z.Label1.Text)
         End Using
     End Sub

@@ -29,7 +29,7 @@ Module Zadani
     Friend Function Plochy() As Single()
         Using z As New ZF_Strecha()
             z.Show()
-            z.PlocToolStripMenuItem.PerformClick()
+            z.PlocháStřechaToolStripMenuItem.PerformClick()
         End Using
         Using v As New Vypocet_SbP()
             v.Show()
